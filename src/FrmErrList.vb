@@ -106,6 +106,8 @@ Public Class FrmErrList
 
         Finally
             ListView1.Visible = True
+            ' Under Mono the column headers stay blank after the hide above until the header style is set again.
+            ListView1.HeaderStyle = ColumnHeaderStyle.None : ListView1.HeaderStyle = ColumnHeaderStyle.Clickable
 
         End Try
     End Sub
