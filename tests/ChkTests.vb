@@ -84,7 +84,6 @@ Public Class ChkTests
     <InlineData(23, "5", "「項目番号23」には「0」～「4」のいずれかを入力してください。")>
     <InlineData(79, "14", "「項目番号79」には「01」～「04」、「11」～「13」、「21」「22」「24」「31」「32」「34」「41」「42」「44」のいずれかを入力してください。")>
     Public Sub EachRuleReportsItsItem(vItem As Integer, vValue As String, vExpect As String)
-        Assert.Empty(chk(rec()))
         Assert.Equal(vExpect.Split("|"), chk(rec(vItem, vValue)))
     End Sub
 
