@@ -329,7 +329,8 @@ Module Md_chk_jiki_kyu
 
         Try
             vCol = vBat_txt.Split(",")
-            w_value = vCol(vIdx - 1)
+            ' An item beyond the end of a short record is missing too.
+            If vCol.Length < vIdx Then w_value = "" Else w_value = vCol(vIdx - 1)
             w_base = ""
             ' Whitespace alone counts as missing.
             If w_value.Trim = "" Then
@@ -514,7 +515,7 @@ Module Md_chk_jiki_kyu
 
         Try
             vCol = vBat_txt.Split(",")
-            w_value = vCol(vIdx - 1)
+            If vCol.Length < vIdx Then w_value = "" Else w_value = vCol(vIdx - 1)
             w_base = ""
             ' There is no Trim here, unlike chk_kyu_06, so "401307 " with a trailing space is
             ' reported.
