@@ -14,207 +14,176 @@ Module Md_chk_jiki_kyu
         Dim vCol() As String
 
         '---項目３～　項目チェック
-        Using tg03 As Object = Nothing
-            ' tg03 and the other tgNN names are never read; these blocks only group the calls. The
-            ' number passed is the 1-based item number, so item 4 is vCol(3).
-            chk_kyu_03_z(4, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(5, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_a(6, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(10, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(12, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(14, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(17, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(19, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(20, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(21, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(23, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(24, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(25, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(26, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(28, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(29, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(31, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(33, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(34, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(35, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(36, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(37, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(38, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(39, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(40, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(41, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(42, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(43, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(44, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(45, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(46, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(47, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(49, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(50, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(51, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(52, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(54, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(56, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(57, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(58, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(59, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(60, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(61, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(62, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(63, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(67, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(69, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(74, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(75, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(76, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(77, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(78, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(79, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(80, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(81, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(82, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(83, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(84, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(85, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(87, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(88, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(89, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(90, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(94, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(95, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(96, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(100, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(104, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(108, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(112, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(116, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(120, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(124, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_z(128, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(134, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_k(137, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_a(138, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(139, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(140, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(141, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(142, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_03_h(143, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        ' The number passed is the 1-based item number, so item 4 is vCol(3).
+        chk_kyu_03_z(4, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(5, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_a(6, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(10, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(12, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(14, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(17, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(19, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(20, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(21, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(23, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(24, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(25, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(26, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(28, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(29, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(31, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(33, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(34, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(35, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(36, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(37, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(38, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(39, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(40, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(41, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(42, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(43, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(44, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(45, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(46, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(47, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(49, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(50, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(51, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(52, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(54, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(56, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(57, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(58, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(59, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(60, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(61, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(62, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(63, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(67, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(69, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(74, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(75, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(76, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(77, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(78, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(79, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(80, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(81, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(82, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(83, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(84, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(85, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(87, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(88, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(89, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(90, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(94, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(95, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(96, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(100, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(104, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(108, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(112, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(116, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(120, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(124, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_z(128, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(134, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_k(137, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_a(138, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(139, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(140, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(141, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(142, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_03_h(143, vBat_txt, err_list, err_idx, vErr_hdr)
 
 
         '---項目８～　ブランクチェックが必要な項目
-        Using tg04 As Object = Nothing
-            chk_kyu_04(8, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_04(9, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_04(48, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_04(53, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_04(55, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_04(8, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_04(9, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_04(48, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_04(53, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_04(55, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目５～　必須チェック 
-        Using tg05 As Object = Nothing
-            chk_kyu_05(4, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(5, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(6, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(12, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(14, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(44, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(45, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(46, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(47, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(137, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_05(140, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_05(4, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(5, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(6, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(12, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(14, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(44, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(45, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(46, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(47, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(137, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_05(140, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目１　内容チェック
-        Using tg06 As Object = Nothing
-            chk_kyu_06(1, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_06(1, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目１１　内容チェック
-        Using tg07 As Object = Nothing
-            chk_kyu_07(11, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_07(11, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目１２　内容チェック
-        Using tg08 As Object = Nothing
-            chk_kyu_08(12, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_08(12, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目１２　市区名チェック
-        Using tg09 As Object = Nothing
-            ' This runs on the same item 12 as chk_kyu_08. An address outside the city usually
-            ' also fails here, giving two errors.
-            chk_kyu_09(12, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        ' This runs on the same item 12 as chk_kyu_08. An address outside the city usually
+        ' also fails here, giving two errors.
+        chk_kyu_09(12, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目１４　全角スペースチェック
-        Using tg10 As Object = Nothing
-            ' Item 14 is also the second column of every error line, because vErr_hdr is built
-            ' from vCol(13).
-            chk_kyu_10(14, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        ' Item 14 is also the second column of every error line, because vErr_hdr is built
+        ' from vCol(13).
+        chk_kyu_10(14, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目60～63
-        Using tg60 As Object = Nothing
-            ' Split(",") does no quoting. A comma inside a value shifts every later item, and no
-            ' value read from vCol can contain a comma.
-            vCol = vBat_txt.Split(",")
-            ' This block has no Try. A record with fewer than 63 fields throws to the caller.
-            Dim w_yubin1 As String = vCol(59) '----○○○
-            Dim w_yubin2 As String = vCol(60) '----○○○○
-            Dim w_yubin3 As String = vCol(61)
-            Dim w_yubin4 As String = vCol(62)
-            ' When items 61 to 63 are all blank, a lone "0" in item 60 counts as blank. For
-            ' example, "0,,," triggers no checks, while "0,5,," runs them and reports items 62 and
-            ' 63.
-            If (w_yubin2.Trim() + w_yubin3.Trim() + w_yubin4.Trim()).Trim() = "" Then
-                If w_yubin1.Trim() = "0" Then w_yubin1 = ""
-            End If
-            ' When any one of items 60 to 63 holds a value, all four become required. chk_kyu_11
-            ' re-reads the raw record, so a "0" in item 60 passes there.
-            If (w_yubin1.Trim() + w_yubin2.Trim() + w_yubin3.Trim() + w_yubin4.Trim()).Trim() <> "" Then
-                chk_kyu_11(60, vBat_txt, err_list, err_idx, vErr_hdr)
-                chk_kyu_11(61, vBat_txt, err_list, err_idx, vErr_hdr)
-                chk_kyu_11(62, vBat_txt, err_list, err_idx, vErr_hdr)
-                chk_kyu_11(63, vBat_txt, err_list, err_idx, vErr_hdr)
-            End If
-        End Using
+        ' Split(",") does no quoting. A comma inside a value shifts every later item, and no
+        ' value read from vCol can contain a comma.
+        vCol = vBat_txt.Split(",")
+        ' These lines have no Try. A record with fewer than 63 fields throws to the caller.
+        Dim w_yubin1 As String = vCol(59) '----○○○
+        Dim w_yubin2 As String = vCol(60) '----○○○○
+        Dim w_yubin3 As String = vCol(61)
+        Dim w_yubin4 As String = vCol(62)
+        ' When items 61 to 63 are all blank, a lone "0" in item 60 counts as blank. For
+        ' example, "0,,," triggers no checks, while "0,5,," runs them and reports items 62 and
+        ' 63.
+        If (w_yubin2.Trim() + w_yubin3.Trim() + w_yubin4.Trim()).Trim() = "" Then
+            If w_yubin1.Trim() = "0" Then w_yubin1 = ""
+        End If
+        ' When any one of items 60 to 63 holds a value, all four become required. chk_kyu_11
+        ' re-reads the raw record, so a "0" in item 60 passes there.
+        If (w_yubin1.Trim() + w_yubin2.Trim() + w_yubin3.Trim() + w_yubin4.Trim()).Trim() <> "" Then
+            chk_kyu_11(60, vBat_txt, err_list, err_idx, vErr_hdr)
+            chk_kyu_11(61, vBat_txt, err_list, err_idx, vErr_hdr)
+            chk_kyu_11(62, vBat_txt, err_list, err_idx, vErr_hdr)
+            chk_kyu_11(63, vBat_txt, err_list, err_idx, vErr_hdr)
+        End If
 
         '---項目137　半角スペースチェック
-        Using tg12 As Object = Nothing
-            chk_kyu_12(137, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_12(137, vBat_txt, err_list, err_idx, vErr_hdr)
         '---項目139　内容チェック
-        Using tg13 As Object = Nothing
-            chk_kyu_13(139, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_13(139, vBat_txt, err_list, err_idx, vErr_hdr)
         '---項目140　指定番号のチェック
-        Using tg14 As Object = Nothing
-            chk_kyu_14(140, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_14(140, vBat_txt, err_list, err_idx, vErr_hdr)
 
-        Using tg15 As Object = Nothing
-            ' A blank value is allowed for every item in this group.
-            chk_kyu_15(10, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(50, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(51, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(52, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(54, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(59, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(134, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_15(143, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        ' A blank value is allowed for every item in this group.
+        chk_kyu_15(10, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(50, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(51, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(52, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(54, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(59, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(134, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_15(143, vBat_txt, err_list, err_idx, vErr_hdr)
         '---項目23 給与の種別チェック（0～4の数値）
-        Using tg16 As Object = Nothing
-            chk_kyu_16(23, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_16(23, vBat_txt, err_list, err_idx, vErr_hdr)
 
         '---項目79,84の内容チェック
-        Using tg17 As Object = Nothing
-            chk_kyu_17(79, vBat_txt, err_list, err_idx, vErr_hdr)
-            chk_kyu_17(84, vBat_txt, err_list, err_idx, vErr_hdr)
-        End Using
+        chk_kyu_17(79, vBat_txt, err_list, err_idx, vErr_hdr)
+        chk_kyu_17(84, vBat_txt, err_list, err_idx, vErr_hdr)
 
     End Sub
     Private Sub chk_kyu_03_h(vIdx As Integer, vBat_txt As String, ByRef vErr_list() As String, ByRef vErr_idx As Integer, vErr_hdr As String)
