@@ -4,20 +4,18 @@ Public Class FrmErrList
     Public mAry_errlst_idx As Integer
     '--------------------------------------------------------------------
     Private Sub list_view_head()
-        Using lvcwk As IDisposable = Nothing
-            With ListView1
-                .View = View.Details
-                .Clear()
+        With ListView1
+            .View = View.Details
+            .Clear()
 
-                '----------------------------------------------------------
-                ' カラムの追加
-                .Columns.Add("No.", 40, HorizontalAlignment.Right)
-                .Columns.Add("行目", 45, HorizontalAlignment.Right)
-                .Columns.Add("氏名", 180, HorizontalAlignment.Left)
-                .Columns.Add("エラーメッセージ", 450, HorizontalAlignment.Left)
-                .Columns.Add("項目内容", 300, HorizontalAlignment.Left)
-            End With
-        End Using
+            '----------------------------------------------------------
+            ' カラムの追加
+            .Columns.Add("No.", 40, HorizontalAlignment.Right)
+            .Columns.Add("行目", 45, HorizontalAlignment.Right)
+            .Columns.Add("氏名", 180, HorizontalAlignment.Left)
+            .Columns.Add("エラーメッセージ", 450, HorizontalAlignment.Left)
+            .Columns.Add("項目内容", 300, HorizontalAlignment.Left)
+        End With
 
     End Sub
 
@@ -25,67 +23,65 @@ Public Class FrmErrList
     Private Sub set_view_main()
         Try
             Cursor.Current = Cursors.WaitCursor
-            Using lvcwk As IDisposable = Nothing
 
-                ListView1.Items.Clear()
+            ListView1.Items.Clear()
 
-                Dim WK_gyou As String
-                Dim WK_dat As String
-                Dim WK_shimei As String
-                Dim WK_szyo As String
-                Dim WK_errmsg As String
-                Dim WK_kmk As String
-                ' Starts as "xxx" so the first entry's line normally differs and is shown.
-                Dim WK_gyou_st As String = "xxx"
+            Dim WK_gyou As String
+            Dim WK_dat As String
+            Dim WK_shimei As String
+            Dim WK_szyo As String
+            Dim WK_errmsg As String
+            Dim WK_kmk As String
+            ' Starts as "xxx" so the first entry's line normally differs and is shown.
+            Dim WK_gyou_st As String = "xxx"
 
-                Dim i As Integer
-                Dim ii As Integer = 0
+            Dim i As Integer
+            Dim ii As Integer = 0
 
-                ' mAry_errlst_idx is the last index, not a count, so the array needs idx+1
-                ' entries; with -1 no rows are added and the count reads 0.
-                For i = 0 To mAry_errlst_idx
-                    WK_Dat = mAry_errlst(i)
-                    ii = ii + 1
+            ' mAry_errlst_idx is the last index, not a count, so the array needs idx+1
+            ' entries; with -1 no rows are added and the count reads 0.
+            For i = 0 To mAry_errlst_idx
+                WK_Dat = mAry_errlst(i)
+                ii = ii + 1
 
-                    ' Entries are split on commas, so a field that itself contains a comma shifts
-                    ' every later field one place.
-                    Dim WK_AryCSV() As String = Split(WK_Dat, ",")
+                ' Entries are split on commas, so a field that itself contains a comma shifts
+                ' every later field one place.
+                Dim WK_AryCSV() As String = Split(WK_Dat, ",")
 
-                    WK_gyou = WK_AryCSV(0)
-                    WK_shimei = WK_AryCSV(1)
-                    WK_szyo = WK_AryCSV(2)
-                    WK_errmsg = WK_AryCSV(3)
-                    WK_kmk = WK_AryCSV(4)
+                WK_gyou = WK_AryCSV(0)
+                WK_shimei = WK_AryCSV(1)
+                WK_szyo = WK_AryCSV(2)
+                WK_errmsg = WK_AryCSV(3)
+                WK_kmk = WK_AryCSV(4)
 
-                    Dim wk_g As String = WK_gyou
-                    ' Consecutive entries for the same source line show the line number and name
-                    ' only on the first, so entries must arrive grouped by line.
-                    If WK_gyou_st = WK_gyou Then
-                        wk_g = ""
-                        WK_shimei = ""
-                    End If
+                Dim wk_g As String = WK_gyou
+                ' Consecutive entries for the same source line show the line number and name
+                ' only on the first, so entries must arrive grouped by line.
+                If WK_gyou_st = WK_gyou Then
+                    wk_g = ""
+                    WK_shimei = ""
+                End If
 
-                    Dim item As New ListViewItem
-                    item.Text = ii
-                    Try
-                        item.SubItems.Add(wk_g)
-                        item.SubItems.Add(WK_shimei)
-                        ' Field 4 goes in the fourth column and field 2 in the fifth.
-                        item.SubItems.Add(WK_kmk)
-                        item.SubItems.Add(WK_szyo)
+                Dim item As New ListViewItem
+                item.Text = ii
+                Try
+                    item.SubItems.Add(wk_g)
+                    item.SubItems.Add(WK_shimei)
+                    ' Field 4 goes in the fourth column and field 2 in the fifth.
+                    item.SubItems.Add(WK_kmk)
+                    item.SubItems.Add(WK_szyo)
 
-                    Catch ex As Exception
+                Catch ex As Exception
 
-                    Finally
-                        ListView1.Items.Add(item)
-                    End Try
-                    WK_gyou_st = WK_gyou
+                Finally
+                    ListView1.Items.Add(item)
+                End Try
+                WK_gyou_st = WK_gyou
 
-                Next i
+            Next i
 
-                ' For example, 1234 shows as "1,234".
-                Lbl_status.Text = "エラー件数：" & ii.ToString("#,0")
-            End Using
+            ' For example, 1234 shows as "1,234".
+            Lbl_status.Text = "エラー件数：" & ii.ToString("#,0")
 
         Catch ex As Exception
 
