@@ -29,9 +29,9 @@ Public Class FrmErrList
             Dim WK_gyou As String
             Dim WK_dat As String
             Dim WK_shimei As String
-            Dim WK_szyo As String
-            Dim WK_errmsg As String
             Dim WK_kmk As String
+            Dim WK_base As String
+            Dim WK_errmsg As String
             ' Starts as "xxx" so the first entry's line normally differs and is shown.
             Dim WK_gyou_st As String = "xxx"
 
@@ -41,18 +41,18 @@ Public Class FrmErrList
             ' mAry_errlst_idx is the last index, not a count, so the array needs idx+1
             ' entries; with -1 no rows are added and the count reads 0.
             For i = 0 To mAry_errlst_idx
-                WK_Dat = mAry_errlst(i)
+                WK_dat = mAry_errlst(i)
                 ii = ii + 1
 
                 ' Entries are split on commas, so a field that itself contains a comma shifts
                 ' every later field one place.
-                Dim WK_AryCSV() As String = Split(WK_Dat, ",")
+                Dim WK_AryCSV() As String = Split(WK_dat, ",")
 
                 WK_gyou = WK_AryCSV(0)
                 WK_shimei = WK_AryCSV(1)
-                WK_szyo = WK_AryCSV(2)
-                WK_errmsg = WK_AryCSV(3)
-                WK_kmk = WK_AryCSV(4)
+                WK_kmk = WK_AryCSV(2)
+                WK_base = WK_AryCSV(3)
+                WK_errmsg = WK_AryCSV(4)
 
                 Dim wk_g As String = WK_gyou
                 ' Consecutive entries for the same source line show the line number and name
@@ -68,8 +68,8 @@ Public Class FrmErrList
                     item.SubItems.Add(wk_g)
                     item.SubItems.Add(WK_shimei)
                     ' Field 4 goes in the fourth column and field 2 in the fifth.
+                    item.SubItems.Add(WK_errmsg)
                     item.SubItems.Add(WK_kmk)
-                    item.SubItems.Add(WK_szyo)
 
                 Catch ex As Exception
 
